@@ -219,7 +219,7 @@ Public Class InteropUserControl
             End If
 
             ' Initialize runs on every call, including when the shared form already exists.
-            _frmStyles.Initialize("Royale", True)
+            _frmStyles.Initialize(sSkinStyle, bSkinON)
             _frmStyles.Visible = False
 
             ' Reading Handle creates the window if it does not exist yet, so the skin can be
