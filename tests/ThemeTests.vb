@@ -29,7 +29,7 @@ Public Class ThemeTests
             Dim styleFile As String = Application.StartupPath & "/Styles/WinXP.Royale.cjstyles"
             IO.File.Move(styleFile, styleFile & ".away")
             Try
-                Assert.DoesNotContain("LoadSkin", SkinLines(Sub() ctl.setTheme("Royale", True)))
+                Assert.DoesNotContain("LoadSkin", SkinLines(Sub() InteropUserControl._frmStyles.Initialize("Royale", True)))
             Finally
                 IO.File.Move(styleFile & ".away", styleFile)
             End Try
