@@ -18,8 +18,8 @@ Public Class FrmStyles
     ''' </summary>
     Public Sub Initialize(ByVal sSkinStyle As String, ByVal bSkinON As Boolean)
 
-        Dim sFolder As String
-        sFolder = ""
+        Dim sStyleFile As String
+        sStyleFile = ""
 
         strSkinStyle = sSkinStyle
 
@@ -29,19 +29,19 @@ Public Class FrmStyles
             ' variant is picked later by its INI name.
             Case Office2007Blue, Office2007Aqua
 
-                sFolder = "Office2007.cjstyles"
+                sStyleFile = "Office2007.cjstyles"
 
             Case VistaBlue, VistaBlack, VistaSilver
 
-                sFolder = "Vista.cjstyles"
+                sStyleFile = "Vista.cjstyles"
 
             Case LunaBlue, LunaHomestead, LunaMetallic
 
-                sFolder = "WinXP.Luna.cjstyles"
+                sStyleFile = "WinXP.Luna.cjstyles"
 
             Case Royale
 
-                sFolder = "WinXP.Royale.cjstyles"
+                sStyleFile = "WinXP.Royale.cjstyles"
 
         End Select
 
@@ -50,51 +50,51 @@ Public Class FrmStyles
                                      XtremeSkinFramework.SkinFrameworkApplyOptions.xtpSkinApplyFrame Or _
                                      XtremeSkinFramework.SkinFrameworkApplyOptions.xtpSkinApplyMetrics
 
-        If Not sFolder = "" Then
+        If Not sStyleFile = "" Then
 
             If bSkinON = True Then
 
                 ' A missing style file skips loading without any error, leaving the window as it
                 ' was.
-                If Dir$(Application.StartupPath & "\Styles\" & sFolder) <> "" Then
+                If Dir$(Application.StartupPath & "\Styles\" & sStyleFile) <> "" Then
 
                     Select Case strSkinStyle
 
                         Case Office2007Blue
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALBLUE.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALBLUE.INI")
 
                         Case Office2007Aqua
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALAQUA.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALAQUA.INI")
 
                         Case VistaBlue
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALBLUE.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALBLUE.INI")
 
                         Case VistaBlack
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALBLACK.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALBLACK.INI")
 
                         Case VistaSilver
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALSILVER.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALSILVER.INI")
 
                         Case LunaBlue
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALBLUE.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALBLUE.INI")
 
                         Case LunaHomestead
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALHOMESTEAD.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALHOMESTEAD.INI")
 
                         Case LunaMetallic
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALMETALLIC.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALMETALLIC.INI")
 
                         Case Royale
 
-                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sFolder, "NORMALROYALE.INI")
+                            SkinFramework.LoadSkin(Application.StartupPath & "\Styles\" & sStyleFile, "NORMALROYALE.INI")
 
                     End Select
 
