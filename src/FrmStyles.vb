@@ -99,7 +99,7 @@ Public Class FrmStyles
                     End Select
 
                     ' The skin is applied to this form's own window, and only after it has loaded.
-                    SkinFramework.ApplyWindow((Handle.ToInt32))
+                    SkinFramework.ApplyWindow(Handle.ToInt32)
 
                 End If
 
